@@ -52,6 +52,59 @@ Public Class clsProfile
 
     Private m_Advanced As Profile.clsProfileAdvanced
 
+    ''' <summary>
+    ''' Reads back what Save(RegistryKey) writes. The profile's name is the key's own name.
+    ''' </summary>
+    Public Sub New(profileKey As RegistryKey)
+        m_Name = profileKey.Name.Substring(profileKey.Name.LastIndexOf("\") + 1)
+        m_Advanced = New Profile.clsProfileAdvanced
+
+        With profileKey
+            m_AspectRatio = .GetValue("AspectRatio", String.Empty).ToString
+            m_CommandLineParameters = .GetValue("CommandLineParameters", String.Empty).ToString
+            m_FullScreen = CBool(.GetValue("FullScreen", False))
+            m_WindowRectangle = New Rectangle(RegistryInteger(profileKey, "WindowLeft"), RegistryInteger(profileKey, "WindowTop"), RegistryInteger(profileKey, "WindowWidth"), RegistryInteger(profileKey, "WindowHeight"))
+            m_RefreshRate = RegistryInteger(profileKey, "RefreshRate")
+            m_Resolution = New Size(RegistryInteger(profileKey, "Width"), RegistryInteger(profileKey, "Height"))
+            m_VSync = CBool(.GetValue("VSync", False))
+            Gamma = RegistrySingle(profileKey, "Gamma")
+        End With
+
+        m_Advanced.Load(profileKey)
+    End Sub
+
+    ''' <summary>
+    ''' The default profile, read from the nodes and attributes that Save(XmlDocument) writes.
+    ''' </summary>
+    Public Sub New(profileName As String, hardwareSettingsConfigXMLDOM As Xml.XmlDocument)
+        Dim resolutionNode As Xml.XmlNode = hardwareSettingsConfigXMLDOM.DocumentElement.SelectSingleNode("graphics_card/resolution")
+
+        m_Name = profileName
+        m_Default = True
+        m_Advanced = New Profile.clsProfileAdvanced
+        m_CommandLineParameters = String.Empty
+
+        m_Resolution = New Size(GetNodeAttributeIntegerValue(resolutionNode, "width", 0), GetNodeAttributeIntegerValue(resolutionNode, "height", 0))
+        m_AspectRatio = GetAttributeStringValue(resolutionNode, "aspect", "Normal")
+        m_FullScreen = GetAttributeBooleanValue(resolutionNode, "fullscreen", False)
+        m_VSync = GetAttributeBooleanValue(resolutionNode, "vsync", False)
+        If resolutionNode IsNot Nothing Then
+            m_RefreshRate = GetNodeAttributeIntegerValue(resolutionNode.SelectSingleNode("refreshRate"), "rate", 0)
+        End If
+        Gamma = GetAttributeSingleValue(hardwareSettingsConfigXMLDOM.DocumentElement.SelectSingleNode("graphics_card/gamma"), "level", 1)
+
+        m_Advanced.Load(hardwareSettingsConfigXMLDOM)
+    End Sub
+
+    ''' <summary>
+    ''' A new profile holding a copy of the source's values.
+    ''' </summary>
+    Public Sub New(profileName As String, sourceProfile As clsProfile)
+        m_Name = profileName
+        m_Advanced = New Profile.clsProfileAdvanced
+        CopyFrom(sourceProfile)
+    End Sub
+
 
     ''' <summary>
     ''' Writes this profile under a subkey named by Name; default profiles are never written

@@ -114,7 +114,7 @@ Public Class clsApplicationUpdater
                 Loop While bytesRead > 0 And cancelDownload = False
                 ' End of this while condition indicates we may have just completed the last
                 ' read OR maybe we were asked to stop the download so...
-                RaiseEvent DownloadProgress(bytesRead, totalBytes, False)
+                RaiseEvent DownloadProgress(bytesCumulativeRead, totalBytes, False)
 
             Catch ex As Exception
                 Throw New Exception("Failed to download application update", ex)

@@ -269,7 +269,7 @@ Public Class clsSettings
                 End If
             End If
 
-            If m_HardwareSettingsFolder.Value Is DBNull.Value Then
+            If m_HardwareSettingsFolder.Value Is Nothing Then
                 Return String.Empty
             Else
                 Return m_HardwareSettingsFolder.Value

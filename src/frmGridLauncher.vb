@@ -591,6 +591,12 @@ Public Class frmGridLauncher
     End Sub
 
     Private Function SwitchToExistingGRIDCopy() As Boolean
+        For Each gridProcess As Process In Process.GetProcessesByName(GRID_PROCESS_NAME)
+            If IsIconic(gridProcess.MainWindowHandle) Then ShowWindowAsync(gridProcess.MainWindowHandle, SW_RESTORE)
+            SetForegroundWindow(gridProcess.MainWindowHandle)
+            BringWindowToTop(gridProcess.MainWindowHandle)
+            Return True
+        Next
         Return False
     End Function
 

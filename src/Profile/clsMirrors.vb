@@ -17,6 +17,17 @@ Namespace Profile
         Private m_ForceBilinear As Boolean
         Private m_Size As Drawing.Size
 
+        Public Overrides Sub Load(ByVal xmlDOM As XmlDocument)
+            Dim xmlElement As XmlElement
+
+            xmlElement = GetElement(xmlDOM, "mirrors", False)
+            m_ForceBilinear = GetAttribute(xmlElement, "forceBilinear", False)
+            m_Size = New Drawing.Size(GetAttribute(xmlElement, "width", 0), GetAttribute(xmlElement, "height", 0))
+
+            MyBase.Load(xmlElement)
+
+        End Sub
+
         Public Overrides Sub Save(ByVal xmlDOM As XmlDocument)
             Dim xmlElement As XmlElement
 
@@ -28,6 +39,15 @@ Namespace Profile
             SetAttribute(xmlDOM, xmlElement, "height", m_Size.Height)
 
             MyBase.Save(xmlElement)
+
+        End Sub
+
+        Public Overrides Sub Load(ByVal rootKey As RegistryKey)
+
+            m_ForceBilinear = GetRegistryValue(rootKey, "ForceBilinear", m_ForceBilinear)
+            m_Size = New Drawing.Size(GetRegistryValue(rootKey, "Width", m_Size.Width), GetRegistryValue(rootKey, "Height", m_Size.Height))
+
+            MyBase.Load(rootKey)
 
         End Sub
 
