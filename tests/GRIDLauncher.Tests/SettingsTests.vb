@@ -92,14 +92,13 @@ Public Class SettingsTests
         Settings.GRIDExePath = WriteFile(folder, "GRID.exe")
 
         Using launcher As New frmGridLauncher
-            Dim run = Function(name As String) GetType(frmGridLauncher).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(launcher, If(name = "SetupForm", {CObj(True)}, Nothing))
-            run("SetupForm")
+            Run(launcher, "SetupForm", True)
             DefaultProfile.Gamma = 2.0
             DefaultProfile.Advanced.Mirrors.Size = New Size(64, 32)
 
-            Assert.True(CBool(run("BackupHardwareSettingsConfigFile")))
-            Assert.True(CBool(run("WriteToHardwareSettingsConfigFile")))
-            Assert.True(CBool(run("BackupHardwareSettingsConfigFile")))
+            Assert.True(CBool(Run(launcher, "BackupHardwareSettingsConfigFile")))
+            Assert.True(CBool(Run(launcher, "WriteToHardwareSettingsConfigFile")))
+            Assert.True(CBool(Run(launcher, "BackupHardwareSettingsConfigFile")))
         End Using
 
         Assert.Equal(SAMPLE_CONFIG, File.ReadAllText(Settings.HardwareSettingsConfigBackupPath))
@@ -107,5 +106,9 @@ Public Class SettingsTests
         Assert.Equal(2.0!, written.Gamma)
         Assert.Equal(New Size(64, 32), written.Advanced.Mirrors.Size)
     End Sub
+
+    Private Shared Function Run(launcher As frmGridLauncher, methodName As String, ParamArray arguments() As Object) As Object
+        Return GetType(frmGridLauncher).GetMethod(methodName, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(launcher, arguments)
+    End Function
 
 End Class
