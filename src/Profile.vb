@@ -119,30 +119,33 @@ Public Class clsProfile
         profileKey = profilesRootKey.CreateSubKey(m_Name)
 
         With profileKey
-            .SetValue("AspectRatio", m_AspectRatio)
+            Try
+                .SetValue("AspectRatio", m_AspectRatio)
 
-            .SetValue("CommandLineParameters", m_CommandLineParameters)
+                .SetValue("CommandLineParameters", m_CommandLineParameters)
 
-            ' The Boolean and Single values go through SetValue's object overload and are
-            ' stored as strings; only the Integer values become DWORDs.
-            .SetValue("FullScreen", m_FullScreen)
-            .SetValue("WindowLeft", m_WindowRectangle.Left)
-            .SetValue("WindowTop", m_WindowRectangle.Top)
-            .SetValue("WindowWidth", m_WindowRectangle.Width)
-            .SetValue("WindowHeight", m_WindowRectangle.Height)
+                ' The Boolean and Single values go through SetValue's object overload and are
+                ' stored as strings; only the Integer values become DWORDs.
+                .SetValue("FullScreen", m_FullScreen)
+                .SetValue("WindowLeft", m_WindowRectangle.Left)
+                .SetValue("WindowTop", m_WindowRectangle.Top)
+                .SetValue("WindowWidth", m_WindowRectangle.Width)
+                .SetValue("WindowHeight", m_WindowRectangle.Height)
 
-            .SetValue("RefreshRate", m_RefreshRate)
-            .SetValue("Width", m_Resolution.Width)
-            .SetValue("Height", m_Resolution.Height)
+                .SetValue("RefreshRate", m_RefreshRate)
+                .SetValue("Width", m_Resolution.Width)
+                .SetValue("Height", m_Resolution.Height)
 
-            .SetValue("VSync", m_VSync)
+                .SetValue("VSync", m_VSync)
 
-            .SetValue("Gamma", m_Gamma)
+                .SetValue("Gamma", m_Gamma)
 
-            ' Advanced settings go into the same subkey, so this must run before Close.
-            m_Advanced.Save(profileKey)
+                ' Advanced settings go into the same subkey, so this must run before Close.
+                m_Advanced.Save(profileKey)
 
-            .Close()
+            Finally
+                .Close()
+            End Try
         End With
     End Sub
 

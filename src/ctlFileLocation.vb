@@ -66,16 +66,17 @@ Imports System.IO
     End Sub
 
     Private Sub cmdBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowse.Click
-        Dim file As New OpenFileDialog
-        With file
-            .Title = m_BrowseTitle
-            .Filter = m_Filter
-            ' Opens the dialog on the current path.
-            .FileName = txtFilename.Text
-            If .ShowDialog = Windows.Forms.DialogResult.OK Then
-                txtFilename.Text = .FileName
-            End If
-        End With
+        Using file As New OpenFileDialog
+            With file
+                .Title = m_BrowseTitle
+                .Filter = m_Filter
+                ' Opens the dialog on the current path.
+                .FileName = txtFilename.Text
+                If .ShowDialog = Windows.Forms.DialogResult.OK Then
+                    txtFilename.Text = .FileName
+                End If
+            End With
+        End Using
     End Sub
 
     Public Property Caption() As String

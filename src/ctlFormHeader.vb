@@ -13,6 +13,7 @@ Public Class ctlFormHeader
             'paint background
             gradientBrush = New LinearGradientBrush(Me.ClientRectangle, Color.White, Me.BackColor, LinearGradientMode.ForwardDiagonal)
             .FillRectangle(gradientBrush, Me.ClientRectangle)
+            gradientBrush.Dispose()
 
             'paint bottom line
             .DrawLine(Pens.Gray, Me.ClientRectangle.Left, Me.ClientRectangle.Bottom - 1, Me.ClientRectangle.Right, Me.ClientRectangle.Bottom - 1)

@@ -34,6 +34,7 @@ Public Class ctlGridBanner
         m_BackgroundAnim = New System.ComponentModel.BackgroundWorker
         With m_BackgroundAnim
             .WorkerSupportsCancellation = True
+            .WorkerReportsProgress = True
         End With
 
         RunAnimation()
@@ -88,6 +89,7 @@ Public Class ctlGridBanner
                                                 m_InitialImage.Width))
             Dim newg As Graphics = Graphics.FromImage(scaledBitmap)
             newg.DrawImage(m_InitialImage, scaledBitmap.GetBounds(GraphicsUnit.Pixel))
+            newg.Dispose()
             m_Background = scaledBitmap
         End If
 
@@ -98,6 +100,7 @@ Public Class ctlGridBanner
                                    My.Resources.Disclaimer.Height)
             Dim discg As Graphics = Graphics.FromImage(disc)
             discg.DrawImage(My.Resources.Disclaimer, My.Resources.Disclaimer.GetBounds(GraphicsUnit.Pixel))
+            discg.Dispose()
             m_Disclaimer = disc
             ' Places the disclaimer in the bottom-right corner of the client area.
             m_DisclaimerRect = New Rectangle(Me.ClientRectangle.Width - m_Disclaimer.Width, _
@@ -136,16 +139,20 @@ Public Class ctlGridBanner
                             Dim clip As New Drawing2D.GraphicsPath
                             clip.AddEllipse(eRect)
                             .SetClip(clip)
+                            clip.Dispose()
                         End If
                         .DrawImage(m_Background, New PointF(0, 0))
                         .ResetClip()
                         .SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
-                        .DrawEllipse(New Pen(Color.White, 3), eRect)
+                        Using circlePen As New Pen(Color.White, 3)
+                            .DrawEllipse(circlePen, eRect)
+                        End Using
 
                     Case ANIMATION_TYPE.FadeIn
                         .DrawImage(m_Background, New PointF(0, 0))
                         Dim fade As New SolidBrush(Color.FromArgb(255 - CInt(m_AnimValue), 0, 0, 10))
                         .FillRectangle(fade, ClientRectangle)
+                        fade.Dispose()
 
                     Case ANIMATION_TYPE.Rotate
                         Dim OrigTransform As Drawing2D.Matrix = .Transform
@@ -168,6 +175,7 @@ Public Class ctlGridBanner
                         .DrawImage(m_Background, New PointF(0, 0))
                         .DrawImage(m_Disclaimer, m_DisclaimerRect)
                         .FillRectangle(disclaimerOverlay, m_DisclaimerRect)
+                        disclaimerOverlay.Dispose()
 
                     Case Else
                         .DrawImage(m_Background, New PointF(0, 0))
@@ -188,6 +196,8 @@ Public Class ctlGridBanner
 
     Private Sub ctlGridBanner_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
         ' Get rid of the disclaimer / background image to re-center them
+        If m_Background IsNot Nothing Then m_Background.Dispose()
+        If m_Disclaimer IsNot Nothing Then m_Disclaimer.Dispose()
         m_Background = Nothing
         m_Disclaimer = Nothing
         Me.Invalidate()
@@ -195,7 +205,7 @@ Public Class ctlGridBanner
 
     Private Sub m_BackgroundAnim_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles m_BackgroundAnim.DoWork
         Do While Not m_BackgroundAnim.CancellationPending
-            Me.Invalidate()
+            m_BackgroundAnim.ReportProgress(0)
             Threading.Thread.Sleep(50)
 
             Select Case m_AnimationType
@@ -255,7 +265,7 @@ Public Class ctlGridBanner
         ' The fade is skipped if a cancel is already pending. Otherwise the overlay alpha drops by
         ' 15 from 255 to 0, which takes 17 steps of 50 ms, about 0.85 s.
         Do While Not m_BackgroundAnim.CancellationPending And m_AnimValue > 0
-            Me.Invalidate()
+            m_BackgroundAnim.ReportProgress(0)
             Threading.Thread.Sleep(50)
             If m_AnimValue - 15 > 0 Then
                 m_AnimValue -= 15
@@ -267,13 +277,18 @@ Public Class ctlGridBanner
         m_AnimValue = 0
         ' With None, Paint uses the Else branch, which draws the still image with the disclaimer.
         m_AnimationType = ANIMATION_TYPE.None
-        Me.Invalidate()
+        m_BackgroundAnim.ReportProgress(0)
         ' DoWork runs on a worker thread, so handlers are called off the UI thread.
         RaiseEvent AnimationFinished()
 
         ' Garbage collect to try to remove some of the unused images for animation
         GC.Collect()
 
+    End Sub
+
+    Private Sub m_BackgroundAnim_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles m_BackgroundAnim.ProgressChanged
+        ' Raised on the UI thread, which owns the window handle that Invalidate uses.
+        Me.Invalidate()
     End Sub
 
     Private Sub timerAnimation_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timerAnimation.Tick
@@ -291,6 +306,9 @@ Public Class ctlGridBanner
         End Get
         Set(ByVal value As Image)
             m_InitialImage = value
+            If m_Background IsNot Nothing Then m_Background.Dispose()
+            m_Background = Nothing
+            Me.Invalidate()
         End Set
     End Property
 End Class

@@ -229,6 +229,7 @@ Public Class frmApplicationUpdater
                     txtTargetPath.Text = .FileName
                 End If
             End With
+            sfd.Dispose()
         Catch
         End Try
 

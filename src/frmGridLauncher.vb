@@ -324,8 +324,8 @@ Public Class frmGridLauncher
     End Function
 
     Private Sub SaveASetting(ByVal name As String, ByVal value As String)
-        Dim regSettings As RegistryKey = Registry.CurrentUser.OpenSubKey(REG_PATH)
-        If regSettings IsNot Nothing Then
+        Dim regSettings As RegistryKey = Registry.CurrentUser.OpenSubKey(REG_PATH, True)
+        If regSettings Is Nothing Then
             regSettings = Registry.CurrentUser.CreateSubKey(REG_PATH, RegistryKeyPermissionCheck.ReadWriteSubTree)
         End If
         If regSettings IsNot Nothing Then
@@ -720,8 +720,8 @@ Public Class frmGridLauncher
     '--- Getters/Setters
     Private Property SelectedResolution() As Size
         Get
-            ' If the text does not split into exactly two parts, the getter falls off the end and
-            ' returns an empty Size (0 x 0). ValidateSettings rejects that. Text comparison makes
+            ' If the text does not split into exactly two numeric parts, the getter falls off the end
+            ' and returns an empty Size (0 x 0). ValidateSettings rejects that. Text comparison makes
             ' "X" match as well as "x". For example, "1280 x 1024" splits into "1280 " and "
             ' 1024", which trim to Size(1280, 1024).
             Dim SplitChars() As String = {""}
@@ -731,7 +731,7 @@ Public Class frmGridLauncher
             ElseIf cboResolution.SelectedItem IsNot Nothing Then
                 splitResolution = Split(cboResolution.SelectedItem.ToString(), RESOLUTION_SEPARATOR, , CompareMethod.Text)
             End If
-            If splitResolution.Length = 2 Then
+            If splitResolution.Length = 2 AndAlso IsNumeric(splitResolution(splitResolution.GetLowerBound(0))) AndAlso IsNumeric(splitResolution(splitResolution.GetLowerBound(0) + 1)) Then
                 Return New Size(CInt(splitResolution(splitResolution.GetLowerBound(0)).Trim()), CInt(splitResolution(splitResolution.GetLowerBound(0) + 1).Trim()))
             End If
         End Get
@@ -949,6 +949,7 @@ Public Class frmGridLauncher
                 If newProfile IsNot Nothing Then
                     e.TabPage.Tag = newProfile
                     e.TabPage.Text = newProfile.Name
+                    SetControlsFromProfile(newProfile)
                     tabProfiles.TabPages.Add(NEW_PROFILE_TAB_CAPTION)
                 Else
                     e.Cancel = True
@@ -958,7 +959,7 @@ Public Class frmGridLauncher
                 ' Existing Profile
                 SetControlsFromProfile(CType(e.TabPage.Tag, clsProfile))
             End If
-            m_CurrentTabIndex = tabProfiles.SelectedIndex
+            m_CurrentTabIndex = e.TabPageIndex
         End If
     End Sub
 
@@ -1049,6 +1050,7 @@ Public Class frmGridLauncher
                     tabProfiles.TabPages.Insert(tabProfiles.TabCount - 1, name)
                     tabProfiles.SelectedTab = tabProfiles.TabPages(tabProfiles.TabCount - 2)
                     tabProfiles.SelectedTab.Tag = newProfile
+                    m_CurrentTabIndex = tabProfiles.SelectedIndex
                     m_IgnoreEvents = False
                     SetControlsFromProfile(newProfile)
                 Else
@@ -1062,7 +1064,18 @@ Public Class frmGridLauncher
         If m_MouseOverTab IsNot Nothing Then
             If MsgBox("Are you sure you want to delete the profile '" & m_MouseOverTab.Text & "'?", _
                       MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Delete Profile") = MsgBoxResult.Yes Then
+                ' The tracked index follows the tabs that remain. A deleted current profile leaves
+                ' none tracked, so its values are not saved into the tab that takes its place.
+                Dim deletedIndex As Integer = tabProfiles.TabPages.IndexOf(m_MouseOverTab)
+                If deletedIndex < m_CurrentTabIndex Then
+                    m_CurrentTabIndex -= 1
+                ElseIf deletedIndex = m_CurrentTabIndex Then
+                    m_CurrentTabIndex = -1
+                End If
                 tabProfiles.TabPages.Remove(m_MouseOverTab)
+                ' Windows then selects the first tab through Selecting; Mono keeps the index without
+                ' raising it, so the first tab is selected here.
+                If m_CurrentTabIndex = -1 Then tabProfiles.SelectedIndex = 0
                 ' The profile is removed by the tab text, which equals the profile name.
                 m_Profiles.Remove(m_MouseOverTab.Text)
             End If

@@ -126,9 +126,106 @@ Public Class ProfileTests
     End Sub
 
     <Fact>
+    Public Sub EachProfileTabKeepsItsOwnEdits()
+        Using launcher As frmGridLauncher = OpenLauncherWithSavedProfile()
+            SelectTab(launcher, "a")
+            Assert.Equal("-a", launcher.txtCommandLineParameters.Text)
+            launcher.txtCommandLineParameters.Text = "-edited"
+            SelectTab(launcher, "Current")
+            Assert.Equal(String.Empty, launcher.txtCommandLineParameters.Text)
+            Assert.Equal("-edited", TabProfile(launcher, "a").CommandLineParameters)
+
+            ' A new profile is a copy of Current, and the controls show it.
+            SelectTab(launcher, "a")
+            AnswerNextDialog("OK", "b")
+            SelectTab(launcher, "New Profile")
+            Assert.Equal(String.Empty, launcher.txtCommandLineParameters.Text)
+            SelectTab(launcher, "a")
+            Assert.Equal(String.Empty, TabProfile(launcher, "b").CommandLineParameters)
+            Assert.Equal("-edited", TabProfile(launcher, "a").CommandLineParameters)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CopyingOrDeletingATabLeavesTheOtherProfilesAlone()
+        Using launcher As frmGridLauncher = OpenLauncherWithSavedProfile()
+            RightClickTab(launcher, "a")
+            AnswerNextDialog("OK", "copy")
+            Run(launcher, "mnuPopupCopy_Click", launcher, EventArgs.Empty)
+            Assert.Equal("-a", launcher.txtCommandLineParameters.Text)
+            launcher.txtCommandLineParameters.Text = "-copy"
+            SelectTab(launcher, "Current")
+            Assert.Equal("-copy", TabProfile(launcher, "copy").CommandLineParameters)
+            Assert.Equal("-a", TabProfile(launcher, "a").CommandLineParameters)
+
+            RightClickTab(launcher, "a")
+            AnswerNextDialog("Yes")
+            Run(launcher, "mnuPopupDelete_Click", launcher, EventArgs.Empty)
+            SelectTab(launcher, "Current")
+            Assert.Null(TabProfile(launcher, "a"))
+            Assert.Equal("-copy", TabProfile(launcher, "copy").CommandLineParameters)
+            Assert.Equal(String.Empty, TabProfile(launcher, "Current").CommandLineParameters)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ResolutionWithAMissingPartIsNoResolution()
+        Using launcher As frmGridLauncher = OpenLauncherWithSavedProfile()
+            launcher.cboResolution.Text = "800 x"
+            Run(launcher, "cboResolution_Validating", launcher.cboResolution, New ComponentModel.CancelEventArgs())
+            Assert.Equal("0 x 0", launcher.cboResolution.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GammaIsClampedToItsRange()
         Assert.Equal(clsProfile.GAMMA_MAXIMUM_VALUE, New clsProfile("Current", SampleConfigDocument(SAMPLE_CONFIG.Replace("1.2", "3.7"))).Gamma)
         Assert.Equal(clsProfile.GAMMA_MINIMUM_VALUE, New clsProfile("Current", SampleConfigDocument(SAMPLE_CONFIG.Replace("1.2", "0.1"))).Gamma)
     End Sub
+
+    ''' <summary>
+    ''' The main window as at start, on the sample files with one saved profile, "a".
+    ''' </summary>
+    Private Function OpenLauncherWithSavedProfile() As frmGridLauncher
+        UseSampleSettingsFiles()
+        Dim saved As New clsProfile("a", New clsProfile("Current", SampleConfigDocument()))
+        saved.CommandLineParameters = "-a"
+        Using profilesKey As RegistryKey = Registry.CurrentUser.CreateSubKey(REG_PATH & "\Profiles")
+            saved.Save(profilesKey)
+        End Using
+        Dim launcher As New frmGridLauncher
+        Run(launcher, "SetupForm", True)
+        Return launcher
+    End Function
+
+    ''' <summary>
+    ''' Clicks a tab as Windows reports it: Selecting comes while the previous tab is still selected.
+    ''' </summary>
+    Private Sub SelectTab(launcher As frmGridLauncher, text As String)
+        Dim page As TabPage = FindTab(launcher, text)
+        Dim e As New TabControlCancelEventArgs(page, launcher.tabProfiles.TabPages.IndexOf(page), False, TabControlAction.Selecting)
+        Run(launcher, "tabProfiles_Selecting", launcher.tabProfiles, e)
+        If Not e.Cancel Then launcher.tabProfiles.SelectedTab = page
+    End Sub
+
+    ''' <summary>
+    ''' A right-click selects the tab and makes it the target of the popup menu.
+    ''' </summary>
+    Private Sub RightClickTab(launcher As frmGridLauncher, text As String)
+        SelectTab(launcher, text)
+        GetType(frmGridLauncher).GetField("m_MouseOverTab", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(launcher, FindTab(launcher, text))
+    End Sub
+
+    Private Function FindTab(launcher As frmGridLauncher, text As String) As TabPage
+        For Each page As TabPage In launcher.tabProfiles.TabPages
+            If page.Text = text Then Return page
+        Next
+        Return Nothing
+    End Function
+
+    Private Function TabProfile(launcher As frmGridLauncher, text As String) As clsProfile
+        Dim page As TabPage = FindTab(launcher, text)
+        Return If(page Is Nothing, Nothing, CType(page.Tag, clsProfile))
+    End Function
 
 End Class

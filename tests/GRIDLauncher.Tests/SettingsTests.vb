@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Class SettingsTests
 
     <Fact>
@@ -85,11 +83,7 @@ Public Class SettingsTests
     ''' </summary>
     <Fact>
     Public Sub LaunchBacksUpTheConfigFileOnceAndWritesTheProfileIntoIt()
-        Dim folder As String = UseTestRegistryAndFolder()
-        Settings.HardwareSettingsConfigPath = WriteFile(folder, "hardware_settings_config.xml", SAMPLE_CONFIG)
-        Settings.HardwareSettingsInfoPath = WriteFile(folder, "hardware_settings_info.xml",
-            "<hardware_settings_info><graphics_card name=""Card""><resolution width=""1024"" height=""768""><refreshRate rate=""75"" /></resolution></graphics_card></hardware_settings_info>")
-        Settings.GRIDExePath = WriteFile(folder, "GRID.exe")
+        UseSampleSettingsFiles()
 
         Using launcher As New frmGridLauncher
             Run(launcher, "SetupForm", True)
@@ -106,9 +100,5 @@ Public Class SettingsTests
         Assert.Equal(2.0!, written.Gamma)
         Assert.Equal(New Size(64, 32), written.Advanced.Mirrors.Size)
     End Sub
-
-    Private Shared Function Run(launcher As frmGridLauncher, methodName As String, ParamArray arguments() As Object) As Object
-        Return GetType(frmGridLauncher).GetMethod(methodName, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(launcher, arguments)
-    End Function
 
 End Class
