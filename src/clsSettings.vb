@@ -93,7 +93,7 @@ Public Class clsSettings
         ' Enums and integers are stored as their numeric text. For example,
         ' ProcessPriorityClass.Normal is stored as "32", which the getter converts back.
         If m_GRIDProcessPriorty.Determined = True Then SaveASetting(REG_SETTING_GRIDPROCESSPRIORITY, CInt(Me.GRIDProcessPriority).ToString)
-        If m_GRIDProcessProcessor.Determined = True Then SaveASetting(REG_SETTING_GRIDPROCESSPROCESSOR, CInt(Me.GRIDProcessProcessor).ToString)
+        If m_GRIDProcessProcessor.Determined = True Then SaveASetting(REG_SETTING_GRIDPROCESSPROCESSOR, Me.GRIDProcessProcessor.ToString)
         If m_AutomaticUpdates.Determined = True Then SaveASetting(REG_SETTING_AUTOMATICUPDATES, CInt(Me.AutomaticUpdates).ToString)
         If m_UpdateURL.Determined = True Then SaveASetting(REG_SETTING_UPDATEURL, Me.UpdateURL)
 
@@ -310,7 +310,7 @@ Public Class clsSettings
                 m_HardwareSettingsConfigPath.Value = returnedHardwareSettingConfigPath
 
             End If
-            Return CStr(m_HardwareSettingsConfigPath.Value)
+            Return m_HardwareSettingsConfigPath.Value
         End Get
         Set(ByVal value As String)
             ' Paths to files that do not exist are ignored without any error.
@@ -350,7 +350,7 @@ Public Class clsSettings
                 m_HardwareSettingsInfoPath.Value = returnedHardwareSettingInfoPath
             End If
 
-            Return CStr(m_HardwareSettingsInfoPath.Value)
+            Return m_HardwareSettingsInfoPath.Value
         End Get
         Set(ByVal value As String)
             If File.Exists(value) = True Then
@@ -459,7 +459,7 @@ Public Class clsSettings
                 End If
             End If
 
-            Return CStr(m_GRIDExePath.Value)
+            Return m_GRIDExePath.Value
         End Get
         Set(ByVal value As String)
             If File.Exists(value) = True Then
@@ -483,13 +483,13 @@ Public Class clsSettings
                     Try
                         ' Boolean.ToString writes "True"/"False", and CBool reads that text
                         ' back. Any other text falls through to False.
-                        .Value = CBool(Me.GetASetting(REG_SETTING_CLOSELAUNCHERWHENSTARTINGGRID, CBool(False).ToString))
+                        .Value = CBool(Me.GetASetting(REG_SETTING_CLOSELAUNCHERWHENSTARTINGGRID, False.ToString))
                     Catch Excep As Exception
                         .Value = False
                     End Try
                 End If
 
-                Return CBool(.Value)
+                Return .Value
             End With
         End Get
         Set(ByVal value As Boolean)
@@ -505,13 +505,13 @@ Public Class clsSettings
                 If .Determined = False Then
                     Try
                         ' Text that is not numeric throws and falls back to Normal.
-                        .Value = CType(Me.GetASetting(REG_SETTING_GRIDPROCESSPRIORITY, CInt(32).ToString), ProcessPriorityClass) ' 32 = normal
+                        .Value = CType(Me.GetASetting(REG_SETTING_GRIDPROCESSPRIORITY, CInt(ProcessPriorityClass.Normal).ToString), ProcessPriorityClass)
                     Catch Excep As Exception
                         .Value = ProcessPriorityClass.Normal
                     End Try
                 End If
 
-                Return CType(.Value, ProcessPriorityClass)
+                Return .Value
             End With
         End Get
         Set(ByVal value As ProcessPriorityClass)
@@ -528,7 +528,7 @@ Public Class clsSettings
                     Try
                         ' The value must lie between 1 and Environment.ProcessorCount. For
                         ' example, on a 4-processor machine a stored "6" or "0" becomes 1.
-                        .Value = CInt(Me.GetASetting(REG_SETTING_GRIDPROCESSPROCESSOR, CInt(1).ToString))
+                        .Value = CInt(Me.GetASetting(REG_SETTING_GRIDPROCESSPROCESSOR, "1"))
                         If .Value < 1 OrElse .Value > Environment.ProcessorCount Then
                             .Value = 1
                         End If
@@ -537,7 +537,7 @@ Public Class clsSettings
                     End Try
                 End If
 
-                Return CType(.Value, Integer)
+                Return .Value
             End With
         End Get
         Set(ByVal value As Integer)
@@ -556,15 +556,15 @@ Public Class clsSettings
             With m_AutomaticUpdates
                 If .Determined = False Then
                     Try
-                        ' When nothing is stored, the text "0" is converted. Text that is not
+                        ' When nothing is stored, NotSpecified's number is converted. Text that is not
                         ' numeric gives NotSpecified.
-                        .Value = CType(Me.GetASetting(REG_SETTING_AUTOMATICUPDATES, CInt(0).ToString), enumBooleanTriState)
+                        .Value = CType(Me.GetASetting(REG_SETTING_AUTOMATICUPDATES, CInt(enumBooleanTriState.NotSpecified).ToString), enumBooleanTriState)
                     Catch Excep As Exception
                         .Value = enumBooleanTriState.NotSpecified
                     End Try
                 End If
 
-                Return CType(.Value, enumBooleanTriState)
+                Return .Value
             End With
         End Get
         Set(ByVal value As enumBooleanTriState)
@@ -586,13 +586,13 @@ Public Class clsSettings
                     Try
                         ' The built-in URL is used only when nothing is stored. The setter
                         ' accepts any text without checking it.
-                        .Value = CStr(Me.GetASetting(REG_SETTING_UPDATEURL, APPLICATION_UPDATE_DEFINITION_URL))
+                        .Value = Me.GetASetting(REG_SETTING_UPDATEURL, APPLICATION_UPDATE_DEFINITION_URL)
                     Catch Excep As Exception
                         .Value = APPLICATION_UPDATE_DEFINITION_URL
                     End Try
                 End If
 
-                Return CStr(.Value)
+                Return .Value
             End With
         End Get
         Set(ByVal value As String)
