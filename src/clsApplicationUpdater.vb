@@ -99,7 +99,7 @@ Public Class clsApplicationUpdater
 
                 ' Download in chunks
                 Do
-                    bytesRead = responseStream.Read(fileBuffer, 0, 4096)
+                    bytesRead = responseStream.Read(fileBuffer, 0, fileBuffer.Length)
 
                     If bytesRead <> 0 Then
                         targetFileStream.Write(fileBuffer, 0, bytesRead)
@@ -154,11 +154,9 @@ Public Class clsApplicationUpdater
         ' See WebProxy for corporate proxy server access
         Dim request As HttpWebRequest = DirectCast(WebRequest.Create(URL), HttpWebRequest)
         Dim response As HttpWebResponse = Nothing
-        Dim statusCode As HttpStatusCode = Nothing
 
         Try
             response = DirectCast(request.GetResponse(), HttpWebResponse)
-            statusCode = response.StatusCode
             Return True
         Catch e As Exception
             ' No access, does not exist, bad planning or just being fussy!
@@ -223,33 +221,31 @@ Public Class clsApplicationUpdater
         m_ChangeDescription = String.Empty
 
         If Not xmlDOM Is Nothing Then
-            If Not xmlDOM Is Nothing Then
-                Dim rootElement As XmlElement = xmlDOM.DocumentElement
-                Dim latestVersionElement As XmlNode = rootElement.SelectSingleNode(LATESTVERSION_EL)
-                If Not latestVersionElement Is Nothing Then
-                    For Each versionChangeElement As XmlElement In latestVersionElement.SelectNodes(VERSIONCHANGE_EL)
-                        Try
-                            Dim changeDOTNETDotVersion As New System.Version(versionChangeElement.GetAttribute(VERSIONCHANGE_VERSIONNUMBER_ATTR))
-                            If changeDOTNETDotVersion > My.Application.Info.Version Then
-                                If m_ChangeDescription = String.Empty Then
-                                    m_ChangeDescription = "Changes since v" & My.Application.Info.Version.ToString
-                                    m_ChangeDescription = m_ChangeDescription + vbCrLf + New String("-"c, m_ChangeDescription.Length) + vbCrLf + vbCrLf
-                                End If
-                                Me.m_ChangeDescription = m_ChangeDescription + "V" + changeDOTNETDotVersion.ToString + vbCrLf + New String("-"c, ("V" & changeDOTNETDotVersion.ToString).Length) + vbCrLf + vbCrLf
-
-                                For Each changeLine As XmlElement In versionChangeElement.SelectNodes("Line")
-                                    m_ChangeDescription = m_ChangeDescription + " - " + changeLine.InnerText + vbCrLf + vbCrLf
-                                Next
+            Dim rootElement As XmlElement = xmlDOM.DocumentElement
+            Dim latestVersionElement As XmlNode = rootElement.SelectSingleNode(LATESTVERSION_EL)
+            If Not latestVersionElement Is Nothing Then
+                For Each versionChangeElement As XmlElement In latestVersionElement.SelectNodes(VERSIONCHANGE_EL)
+                    Try
+                        Dim changeVersion As New System.Version(versionChangeElement.GetAttribute(VERSIONCHANGE_VERSIONNUMBER_ATTR))
+                        If changeVersion > My.Application.Info.Version Then
+                            If m_ChangeDescription = String.Empty Then
+                                m_ChangeDescription = "Changes since v" & My.Application.Info.Version.ToString
+                                m_ChangeDescription = m_ChangeDescription + vbCrLf + New String("-"c, m_ChangeDescription.Length) + vbCrLf + vbCrLf
                             End If
-                        Catch ex As Exception
-                            ' Swallow
-                        End Try
+                            Me.m_ChangeDescription = m_ChangeDescription + "V" + changeVersion.ToString + vbCrLf + New String("-"c, ("V" & changeVersion.ToString).Length) + vbCrLf + vbCrLf
 
-                    Next
+                            For Each changeLine As XmlElement In versionChangeElement.SelectNodes("Line")
+                                m_ChangeDescription = m_ChangeDescription + " - " + changeLine.InnerText + vbCrLf + vbCrLf
+                            Next
+                        End If
+                    Catch ex As Exception
+                        ' Swallow
+                    End Try
 
-                End If
-                rootElement = Nothing
+                Next
+
             End If
+            rootElement = Nothing
         End If
     End Sub
 
