@@ -52,12 +52,12 @@ Public Class ctlGridBanner
                 Dim randomType As ANIMATION_TYPE = m_LastAnimationType
                 m_AnimValue = 0
 
-                ' randomType starts as the last type, so the loop runs at least once. r.Next(1, 6)
-                ' gives 1 to 5, so None and Disclaimer are never picked, and the same type never
-                ' plays twice in a row.
+                ' randomType starts as the last type, so the loop runs at least once. The upper
+                ' bound of r.Next is exclusive, so it gives Circle to Vertical: None and Disclaimer
+                ' are never picked, and the same type never plays twice in a row.
                 Do While randomType = m_LastAnimationType OrElse _
                     randomType = ANIMATION_TYPE.Disclaimer
-                    randomType = CType(r.Next(1, 6), ANIMATION_TYPE)
+                    randomType = CType(r.Next(ANIMATION_TYPE.Circle, ANIMATION_TYPE.Disclaimer), ANIMATION_TYPE)
                 Loop
 
                 m_AnimationType = randomType
@@ -72,9 +72,8 @@ Public Class ctlGridBanner
 
     Private ReadOnly Property Center() As Point
         Get
-            Dim p As New Point(CInt(Me.ClientRectangle.Width / 2), _
-                               CInt(Me.ClientRectangle.Height / 2))
-            Return p
+            Return New Point(CInt(Me.ClientRectangle.Width / 2), _
+                             CInt(Me.ClientRectangle.Height / 2))
         End Get
     End Property
 
@@ -117,8 +116,6 @@ Public Class ctlGridBanner
     Private Sub ctlGridBanner_Paint(ByVal sender As Object, _
                                     ByVal e As System.Windows.Forms.PaintEventArgs) _
                                     Handles Me.Paint
-
-        Dim autoPrintPen As New Pen(Color.FromArgb(100, 0, 0, 0))
 
         PrepareBackground()
 
