@@ -724,8 +724,7 @@ Public Class frmGridLauncher
             ' and returns an empty Size (0 x 0). ValidateSettings rejects that. Text comparison makes
             ' "X" match as well as "x". For example, "1280 x 1024" splits into "1280 " and "
             ' 1024", which trim to Size(1280, 1024).
-            Dim SplitChars() As String = {""}
-            Dim splitResolution() As String = SplitChars ' Needed to initialise the array
+            Dim splitResolution() As String = {""}
             If cboResolution.Text <> String.Empty Then
                 splitResolution = Split(cboResolution.Text, RESOLUTION_SEPARATOR, , CompareMethod.Text)
             ElseIf cboResolution.SelectedItem IsNot Nothing Then
