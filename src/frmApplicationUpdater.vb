@@ -134,7 +134,7 @@ Public Class frmApplicationUpdater
     ''' While a download runs, this only sets the flag. The progress handler hands it back to the
     ''' updater through its cancel argument.
     ''' </summary>
-    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
+    Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         m_Cancelled = True
         'close form if not currently downloading
         If Not m_DownloadInProgress Then
@@ -146,7 +146,7 @@ Public Class frmApplicationUpdater
     ''' Download is treated as blocking. The DoEvents in the progress handler is what lets Cancel
     ''' clicks arrive during it.
     ''' </summary>
-    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDownload.Click
+    Private Sub cmdDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDownload.Click
         'validate data and download if valid only
         If ValidateData() Then
             m_Cancelled = False

@@ -15,7 +15,7 @@ Public Class frmUnhandledException
         Me.AcceptButton = Me.cmdClose
     End Sub
 
-    Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdClose.Click
+    Private Sub cmdClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         Me.Close()
     End Sub
 
