@@ -65,10 +65,8 @@ Public Class frmGridLauncher
         Me.Text = My.Application.Info.Title & " v" & My.Application.Info.Version.ToString()
         panelDesignerHidder.Visible = Not SHOW_BANNERS
         With udGamma
-            ' Gamma runs from 0.5 to 2.5, since Decimal(5, ..., scale 1) is 0.5 and Decimal(25,
-            ' ..., scale 1) is 2.5.
-            .Minimum = New Decimal(5, 0, 0, False, 1)
-            .Maximum = New Decimal(25, 0, 0, False, 1)
+            .Minimum = clsProfile.GAMMA_MINIMUM_VALUE
+            .Maximum = clsProfile.GAMMA_MAXIMUM_VALUE
         End With
         ' Everything, links included, stays disabled until start-up finishes.
         SetAllControlStates(False)
