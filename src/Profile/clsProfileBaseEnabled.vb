@@ -17,7 +17,7 @@ Public MustInherit Class clsProfileBaseEnabled
     Protected Overloads Sub Load(ByVal parentElement As Xml.XmlElement)
         ' Only "true", in any case, counts. A missing attribute, or "1", sets False. A missing
         ' element leaves Enabled unchanged.
-        If (parentElement Is Nothing = False) Then m_Enabled = CBool(parentElement.GetAttribute("enabled").ToLower = "true")
+        If (parentElement Is Nothing = False) Then m_Enabled = (parentElement.GetAttribute("enabled").ToLower = "true")
     End Sub
 
     Public Overloads Overrides Sub Load(ByVal rootKey As Microsoft.Win32.RegistryKey)
