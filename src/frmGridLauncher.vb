@@ -989,8 +989,6 @@ Public Class frmGridLauncher
             Dim name As String = InputBox("Enter the name for the profile", "Rename Profile", m_MouseOverTab.Text).Trim()
             If name <> String.Empty And name <> m_MouseOverTab.Text Then
                 ' Proceed
-                Dim iDefaultIndex As Integer = 0
-                Dim iFoundIndex As Integer = 0
                 If name <> NEW_PROFILE_TAB_CAPTION Then
                     Dim profile As clsProfile = CType(m_MouseOverTab.Tag, clsProfile)
                     ' First check whether name not already in use
@@ -1000,10 +998,7 @@ Public Class frmGridLauncher
                                 MsgBox("A profile with this name already exists", MsgBoxStyle.Exclamation)
                                 Exit Sub
                             End If
-                        Else
-                            iDefaultIndex = iFoundIndex
                         End If
-                        iFoundIndex += 1
                     Next
                     ' Can rename
                     m_MouseOverTab.Text = name ' Set the tab page caption
@@ -1030,7 +1025,6 @@ Public Class frmGridLauncher
             If name <> String.Empty Then
                 If name <> NEW_PROFILE_TAB_CAPTION Then
                     ' First check whether name not already in use
-                    Dim originalProfile As clsProfile = CType(m_MouseOverTab.Tag, clsProfile)
                     For Each p As clsProfile In m_Profiles.Values
                         If p.Name = name Then
                             MsgBox("A profile with this name already exists", MsgBoxStyle.Exclamation)
