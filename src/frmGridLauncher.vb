@@ -1,8 +1,6 @@
 Imports Microsoft.Win32
 Imports System.Xml
-Imports System.Windows.Forms.ToolStripItem
 Imports System.IO
-Imports GRIDLauncher.clsSettings
 
 Public Class frmGridLauncher
 
